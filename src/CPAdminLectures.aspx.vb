@@ -1,0 +1,11 @@
+Public Class CPAdminLectures
+    Inherits System.Web.UI.Page
+
+    ''' <summary>
+    ''' Nothing is done on load; the page shows only its markup.
+    ''' </summary>
+    Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+
+    End Sub
+
+End Class
