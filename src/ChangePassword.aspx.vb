@@ -39,7 +39,7 @@ Public Class ChangePassword
                 ClearBoxes()
             End If
         ElseIf Session("Co") = 4 Then
-            Response.Redirect("default.aspx")
+            Response.Redirect("index.aspx")
         End If
     End Sub
 
