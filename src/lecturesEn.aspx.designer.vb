@@ -11,7 +11,7 @@ Partial Public Class lecturesEn
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents VideoFrame As Global.System.Web.UI.HtmlControls.HtmlIframe
+    Protected WithEvents VideoFrame As Global.System.Web.UI.HtmlControls.HtmlGenericControl
     
     '''<summary>
     '''SqlDataSource1 control.

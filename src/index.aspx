@@ -1,0 +1,26 @@
+<%@ Page Title="الرئيسية" Language="vb" AutoEventWireup="false" MasterPageFile="~/Site1.Master" CodeBehind="index.aspx.vb" Inherits="test._default" %>
+<asp:Content ContentPlaceHolderID="ContentPlaceHolder1" runat="server">
+    <div dir="rtl">
+        <asp:ScriptManager ID="ScriptManager1" runat="server" />
+        <asp:UpdatePanel runat="server">
+            <ContentTemplate>
+                <asp:Timer ID="Timer1" runat="server" Interval="1000" />
+                <asp:Label ID="IDLblClock" runat="server" />
+            </ContentTemplate>
+        </asp:UpdatePanel>
+        <h2>المحاضرات المباشرة</h2>
+        <asp:SqlDataSource ID="SqlDataSource1" runat="server" ConnectionString="<%$ ConnectionStrings:db9261ConnectionString %>"
+            SelectCommand="SELECT [LectureTitle], [LectureDate], [LiveURL] FROM [Lecturers].[TLectures] ORDER BY [LectureDate]" />
+        <asp:GridView ID="GridView1" runat="server" DataSourceID="SqlDataSource1" AutoGenerateColumns="False">
+            <Columns>
+                <asp:BoundField DataField="LectureTitle" HeaderText="المحاضرة" />
+                <asp:BoundField DataField="LectureDate" HeaderText="الموعد" />
+                <asp:TemplateField HeaderText="البث المباشر">
+                    <ItemTemplate>
+                        <asp:LinkButton ID="LinkButtonLiveURL" runat="server" CommandArgument='<%# Eval("LiveURL") %>' Text="مشاهدة" />
+                    </ItemTemplate>
+                </asp:TemplateField>
+            </Columns>
+        </asp:GridView>
+    </div>
+</asp:Content>
