@@ -1,6 +1,3 @@
-Imports System.Diagnostics
-Imports System.IO
-
 ' Starts the site as ./run.sh does, with tests/data.sql, once for all the tests.
 Public Class Site
     Implements IDisposable

@@ -3,13 +3,6 @@
 ' RPC sp_executesql) and hands every statement to one in-memory SQLite database.
 ' CREATE SCHEMA X attaches a database named X, so X.Table names work as written.
 ' Usage: SqlServer script.sql [more.sql ...]  (scripts run at start, batches split on GO lines)
-Imports System.IO
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.Text
-Imports System.Text.RegularExpressions
-Imports System.Threading
-Imports Microsoft.Data.Sqlite
 
 Module Program
     Private ReadOnly Database As New SqliteConnection("Data Source=:memory:")
