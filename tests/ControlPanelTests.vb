@@ -8,6 +8,13 @@ Public Class ControlPanelTests
         Return browser.Post("/Login.aspx", "TxbLecturerEmail", email, "TxbPassword", password, "BtnLogin", "Login")
     End Function
 
+    ' Signs in and follows the redirect to the control panel's main page, as a browser does.
+    Private Shared Function SignedIn(email As String, password As String) As Browser
+        Dim browser As New Browser
+        browser.GetPage("/" & SignIn(browser, email, password).Location.TrimStart("/"c))
+        Return browser
+    End Function
+
     <Fact>
     Public Sub LoginAcceptsOnlyTheRightPassword()
         Assert.Equal("CPLMain.aspx", SignIn(New Browser, "ali@example.com", "secret1").Location.TrimStart("/"c))
@@ -18,8 +25,7 @@ Public Class ControlPanelTests
     <Fact>
     Public Sub MainPageShowsLecturerAndLogsOut()
         Dim browser As New Browser
-        SignIn(browser, "ali@example.com", "secret1")
-        Dim main = browser.GetPage("/CPLMain.aspx")
+        Dim main = browser.GetPage("/" & SignIn(browser, "ali@example.com", "secret1").Location.TrimStart("/"c))
         Assert.Equal("Ali Hassan", Browser.Text(main, "IDFullName"))
         Assert.Equal("ali@example.com", Browser.Text(main, "IDEmail"))
         Assert.Matches("Ali Hassan\s+Logout", Browser.Value(main, "BtnLogOut"))
@@ -28,9 +34,7 @@ Public Class ControlPanelTests
 
     <Fact>
     Public Sub OwnInfoIsSavedOnlyWhenEdited()
-        Dim browser As New Browser
-        SignIn(browser, "sara@example.com", "secret2")
-        browser.GetPage("/CPLMain.aspx")
+        Dim browser = SignedIn("sara@example.com", "secret2")
         Assert.Equal("0771", Browser.Value(browser.GetPage("/CPAdminLect.aspx"), "TxbMobileNo"))
         Assert.Equal("", Browser.Text(browser.Post("/CPAdminLect.aspx", Content & "BtnSave", "Save"), "LblMessage"))
         Dim saved = browser.Post("/CPAdminLect.aspx", Content & "TxbAffilation", "University of Baghdad", Content & "BtnSave", "Save")
@@ -47,9 +51,7 @@ Public Class ControlPanelTests
 
     <Fact>
     Public Sub PasswordChangesWithTheRightOldPassword()
-        Dim browser As New Browser
-        SignIn(browser, "omar@example.com", "secret3")
-        browser.GetPage("/CPLMain.aspx")
+        Dim browser = SignedIn("omar@example.com", "secret3")
         Assert.Equal("omar@example.com", Browser.Value(browser.GetPage("/ChangePassword.aspx"), "TxbEmail"))
         Assert.Equal("Password successfully changed", Browser.Text(ChangePassword(browser, "secret3", "newer3", "newer3"), "LblPasswordChange"))
         Assert.Equal("CPLMain.aspx", SignIn(New Browser, "omar@example.com", "newer3").Location.TrimStart("/"c))
@@ -57,9 +59,7 @@ Public Class ControlPanelTests
 
     <Fact>
     Public Sub WrongPasswordsAreRefusedUntilAttemptsRunOut()
-        Dim browser As New Browser
-        SignIn(browser, "ali@example.com", "secret1")
-        browser.GetPage("/CPLMain.aspx")
+        Dim browser = SignedIn("ali@example.com", "secret1")
         browser.GetPage("/ChangePassword.aspx")
         Assert.Equal("Invalid password", Browser.Text(ChangePassword(browser, "wrong", "x", "x"), "LblMessage"))
         Assert.Equal("Invalid password", Browser.Text(ChangePassword(browser, "secret1", "x", "y"), "LblMessage"))
@@ -71,9 +71,7 @@ Public Class ControlPanelTests
 
     <Fact>
     Public Sub LecturesPageOpensInTheControlPanel()
-        Dim browser As New Browser
-        SignIn(browser, "ali@example.com", "secret1")
-        browser.GetPage("/CPLMain.aspx")
+        Dim browser = SignedIn("ali@example.com", "secret1")
         Dim page = browser.GetPage("/CPAdminLectures.aspx")
         Assert.Equal("Lectures", Browser.Text(page, "Label1"))
         Assert.Matches("Ali Hassan\s+Logout", Browser.Value(page, "BtnLogOut"))
