@@ -18,6 +18,8 @@ Public Class Site
             If line Is Nothing Then Throw New Exception("./run.sh ended before the site started")
             If line.StartsWith("Site:") Then Exit Do
         Loop
+        ' Keeps reading what the servers print, so that a full pipe never blocks them.
+        Threading.Tasks.Task.Run(Sub() Server.StandardOutput.ReadToEnd())
         Dim browser As New Browser
         For attempt = 1 To 120
             Try

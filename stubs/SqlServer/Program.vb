@@ -203,7 +203,7 @@ Module Program
     ' Runs a batch and writes its result sets, the rows it changed, or its error.
     Private Sub Execute(w As BinaryWriter, sql As String, values As IEnumerable(Of KeyValuePair(Of String, Object)))
         Dim inRpc = values IsNot Nothing
-        Dim last = If(inRpc, &H1, &H0)
+        Dim more = If(inRpc, &H1, &H0)
         Try
             SyncLock Database
                 Using command = NewCommand(sql)
@@ -217,7 +217,7 @@ Module Program
                             If reader.FieldCount > 0 Then WriteResultSet(w, reader, inRpc)
                         Loop While reader.NextResult()
                         If reader.RecordsAffected >= 0 Then
-                            WriteDone(w, If(inRpc, &HFF, &HFD), last Or &H10, &HC5, reader.RecordsAffected)
+                            WriteDone(w, If(inRpc, &HFF, &HFD), more Or &H10, &HC5, reader.RecordsAffected)
                         ElseIf Not inRpc Then
                             WriteDone(w, &HFD, 0, 0, 0)
                         End If
@@ -225,7 +225,7 @@ Module Program
                 End Using
             End SyncLock
         Catch ex As SqliteException
-            WriteError(w, ex.Message, If(inRpc, &HFF, &HFD), last)
+            WriteError(w, ex.Message, If(inRpc, &HFF, &HFD), more)
         End Try
     End Sub
 
