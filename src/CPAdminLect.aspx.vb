@@ -12,8 +12,7 @@ Public Class CPAdminLect
     Dim BoxesCahnged As Boolean
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ObjectLecturer = New Lectinfo
-        ' The master page stores this key in its own Load, which runs after this one, so here it
-        ' holds the value stored on an earlier request.
+        ' The master page stores this key in its own Init, which runs before this Load.
         ObjectLecturer = Session("LectureInfo")
         ' Load from the database only on first request; on postback the boxes already hold the
         ' posted edits, which a reload would overwrite.

@@ -4,10 +4,10 @@ Public Class CPLecturer
     Inherits System.Web.UI.MasterPage
     Protected Lect As Lectinfo
     ''' <summary>
-    ''' Copies the login entry to "LectureInfo", the key content pages read; it runs after their
-    ''' Load.
+    ''' Copies the login entry to "LectureInfo", the key content pages read; it runs in Init,
+    ''' before their Load.
     ''' </summary>
-    Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Protected Sub Page_Init(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Init
         Lect = Session("Lecturer")
         BtnLogOut.Text = Lect.FullName & vbCrLf & " Logout"
         Session("LectureInfo") = Lect

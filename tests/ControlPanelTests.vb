@@ -42,6 +42,10 @@ Public Class ControlPanelTests
         Dim again = browser.GetPage("/CPAdminLect.aspx")
         Assert.Equal("University of Baghdad", Browser.Value(again, "TxbAffilation"))
         Assert.Equal("Sara Karim", Browser.Value(again, "TxbFullName"))
+        ' Opened straight after signing in, before the main page.
+        Dim first As New Browser
+        SignIn(first, "sara@example.com", "secret2")
+        Assert.Equal("University of Baghdad", Browser.Value(first.GetPage("/CPAdminLect.aspx"), "TxbAffilation"))
     End Sub
 
     Private Shared Function ChangePassword(browser As Browser, old As String, password As String, confirm As String) As Reply
