@@ -27,6 +27,7 @@ Public Class ChangePassword
                     LblMessage.Text = ""
                     If TxbNewPassword.Text.Length > 0 Then
                         If UpdatePassword(ObjLecture.ID, TxbNewPassword.Text) Then
+                            ObjLecture.Password = TxbNewPassword.Text
                             LblPasswordChange.Text = "Password successfully changed"
                         End If
                     End If
