@@ -34,8 +34,8 @@ Public Class DefaultEn
 
     Private Sub GetTime()
 
-        ' Add two hours to convert current time in London to Baghdad time.
-        Dim CurrentTime As DateTime = Now().AddHours(2)
+        ' Baghdad is UTC plus three hours all year, with no daylight saving time.
+        Dim CurrentTime As DateTime = DateTime.UtcNow.AddHours(3)
         ' convert time to hh:mm format
         Dim Time As String = CurrentTime.ToString("hh:mm tt")
         ' convert date to  format

@@ -20,9 +20,9 @@ Public Class _default
         End If
     End Sub
     Private Sub GetTime()
-        Dim NowTime As DateTime = Now
-        ' Baghdad time is server local time plus two hours, with no zone conversion.
-        Dim IraqBagdad As DateTime = NowTime.AddHours(2)
+        Dim NowTime As DateTime = DateTime.UtcNow
+        ' Baghdad time is UTC plus three hours all year.
+        Dim IraqBagdad As DateTime = NowTime.AddHours(3)
         Dim strTime As String = IraqBagdad.ToString("hh:mm tt")
         Dim strDay As String = IraqBagdad.ToString("dd-MM-yyyy")
         IDLblClock.Text = "ساعة بغداد " & strTime & " / تاريخ " & strDay

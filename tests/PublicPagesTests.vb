@@ -24,7 +24,7 @@ Public Class PublicPagesTests
         Dim browser As New Browser
         Dim home = browser.GetPage(page)
         Assert.Matches(clock, Browser.Text(home, "IDLblClock"))
-        Dim baghdad = DateTime.Now.AddHours(2)
+        Dim baghdad = DateTime.UtcNow.AddHours(3)
         Dim shown = Regex.Match(Browser.Text(home, "IDLblClock"), "\d\d:\d\d (AM|PM)").Value
         Assert.Contains(shown, {baghdad.AddMinutes(-1), baghdad}.Select(Function(time) time.ToString("hh:mm tt", Globalization.CultureInfo.InvariantCulture)))
         Assert.Contains("window.open(&#39;https://meet.example.com/biology&#39;,&#39;_blank&#39;); return false;", home.Body)
