@@ -22,7 +22,7 @@ Public Class lectures
             videoId = Mid(youtubeUrl, InStr(youtubeUrl, "youtu.be/") + 9)
             embedUrl = "https://www.youtube.com/embed/" & videoId
         Else
-            embedUrl = "Invalid YouTube URL"
+            embedUrl = "data:text/plain,Invalid YouTube URL"
         End If
 
         Return embedUrl

@@ -43,7 +43,7 @@ Public Class PublicPagesTests
         browser.GetPage(page)
         Assert.Equal("https://www.youtube.com/embed/AAAAAAAAAAA", frame(browser.Post(page, Content & "GridView1$ctl02$ctl00", "Play")))
         Assert.Equal("https://www.youtube.com/embed/BBBBBBBBBBB", frame(browser.Post(page, Content & "GridView1$ctl03$ctl00", "Play")))
-        Assert.Equal("Invalid YouTube URL", frame(browser.Post(page, Content & "GridView1$ctl04$ctl00", "Play")))
+        Assert.Equal("data:text/plain,Invalid YouTube URL", frame(browser.Post(page, Content & "GridView1$ctl04$ctl00", "Play")))
         browser.Post(page, Content & "GridView1$ctl02$ctl00", "Play")
         Dim sorted = browser.Post(page, "__EVENTTARGET", Content & "GridView1", "__EVENTARGUMENT", "Sort$LectureTitle")
         Assert.Equal("", frame(sorted))
