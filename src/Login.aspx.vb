@@ -80,7 +80,7 @@ Public Class Login
 
                     If db9261_dr.Read Then
                         LecturerName = db9261_dr("FullName").ToString
-                        LectID = db9261_dr("LecturerID").ToString
+                        LectID = db9261_dr("LecturerID")
                     End If
                 End Using
                 Return LecturerName
