@@ -11,7 +11,6 @@ Public Class CPAdminLect
     Dim ObjectLecturer As Lectinfo
     Dim BoxesCahnged As Boolean
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        ObjectLecturer = New Lectinfo
         ' The master page stores this key in its own Init, which runs before this Load.
         ObjectLecturer = Session("LectureInfo")
         ' Load from the database only on first request; on postback the boxes already hold the
