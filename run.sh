@@ -16,6 +16,7 @@ dotnet build stubs/SqlServer/SqlServer.vbproj -nologo -v q -o "$run/sqlserver"
 dotnet "$run/sqlserver/SqlServer.dll" "${scripts[@]}" &
 until (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null; do sleep 0.2; kill -0 $! || exit 1; done
 PATH="$root/stubs:$PATH" fastcgi-mono-server4 /applications=/:"$root/src" /socket=tcp:127.0.0.1:$FASTCGI_PORT &
+until (exec 3<>/dev/tcp/127.0.0.1/$FASTCGI_PORT) 2>/dev/null; do sleep 0.2; kill -0 $! || exit 1; done
 cat > "$run/nginx.conf" <<CONF
 daemon off; user root; pid $run/nginx.pid; error_log $run/error.log;
 events {}
